@@ -6,6 +6,7 @@ Imports Microsoft.DirectX.DirectSound
 ''' </summary>
 Public Class Form1
     Dim fxdevice As Device
+    Dim fxbuffers As New List(Of SecondaryBuffer)
     ''' <summary>
     ''' These hold chord sample indices 1 to 12 for the four chord steps, passed to playnote as
     ''' var_fn.
@@ -127,8 +128,18 @@ Public Class Form1
         effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
         ' Default flags play the sample once, without looping. A new buffer is built for every
         ' note.
+        fxbuffers.RemoveAll(AddressOf releasebuffer)
         secondaryBuffer.Play(0, BufferPlayFlags.Default)
+        fxbuffers.Add(secondaryBuffer)
     End Sub
+    ''' <summary>
+    ''' Disposes a buffer whose note has ended, so that RemoveAll drops it from fxbuffers.
+    ''' </summary>
+    Private Function releasebuffer(ByVal buffer As SecondaryBuffer) As Boolean
+        If buffer.Status.Playing Then Return False
+        buffer.Dispose()
+        Return True
+    End Function
     ''' <summary>
     ''' playtone and playtone2 build the same buffer. Only the timer that calls each differs.
     ''' </summary>
@@ -214,7 +225,9 @@ Public Class Form1
             effectDescriptions(0).GuidEffectClass = DSoundHelper.StandardWavesReverbGuid
         End If
         effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
+        fxbuffers.RemoveAll(AddressOf releasebuffer)
         secondaryBuffer.Play(0, BufferPlayFlags.Default)
+        fxbuffers.Add(secondaryBuffer)
     End Sub
     Private Sub playtone2(ByVal var_fn As Integer, ByVal var_eff As Integer, ByVal var_f As Integer)
         Dim requestedBufferDescription As BufferDescription
@@ -297,7 +310,9 @@ Public Class Form1
             effectDescriptions(0).GuidEffectClass = DSoundHelper.StandardWavesReverbGuid
         End If
         effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
+        fxbuffers.RemoveAll(AddressOf releasebuffer)
         secondaryBuffer.Play(0, BufferPlayFlags.Default)
+        fxbuffers.Add(secondaryBuffer)
     End Sub
 
 

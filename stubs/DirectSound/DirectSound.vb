@@ -1,7 +1,7 @@
 ' Stand-in for Managed DirectX's Microsoft.DirectX.DirectSound, which exists only on Windows.
 ' It plays nothing: it reads the PCM WAV it is given and prints one line per played note, with
-' the effect, the playback rate and how long the sample lasts at that rate. Only the members
-' that AlgoSong calls are here.
+' the effect, the playback rate and how long the sample lasts at that rate, and one line per
+' released buffer. Only the members that AlgoSong calls are here.
 Imports System.IO
 Imports System.Reflection
 
@@ -49,7 +49,12 @@ Public Class DSoundHelper
     Public Shared ReadOnly StandardWavesReverbGuid As Guid = Guid.NewGuid()
 End Class
 
+Public Structure BufferStatus
+    Public Playing As Boolean
+End Structure
+
 Public Class SecondaryBuffer
+    Implements IDisposable
     Private ReadOnly description As BufferDescription
     Private ReadOnly parent As Device
     Private ReadOnly blockAlign As Integer
@@ -94,6 +99,19 @@ Public Class SecondaryBuffer
             rate = value
         End Set
     End Property
+
+    Public ReadOnly Property Status() As BufferStatus
+        Get
+            Return New BufferStatus With {.Playing = DateTime.Now < playEnds}
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Prints one line for the released buffer, as Play does for the note.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Console.WriteLine("release at " & rate & " Hz")
+    End Sub
 
     Public Sub SetCurrentPosition(ByVal newPosition As Integer)
         position = newPosition

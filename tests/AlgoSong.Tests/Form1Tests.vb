@@ -36,6 +36,15 @@ Public Class Form1Tests
         Return output.ToString().Trim()
     End Function
 
+    ''' <summary>
+    ''' Waits until every note played so far has ended, then counts the buffers that the next tick
+    ''' releases.
+    ''' </summary>
+    Private Function ReleasedAfterTheNotesEnd(ByVal name As String) As Integer
+        Threading.Thread.Sleep(500)
+        Return Tick(name).Split(ControlChars.Lf).Count(Function(line) line.StartsWith("release at "))
+    End Function
+
     Private Shared Function Played(ByVal effect As String) As String
         Return "play Standard" & effect & "Guid at "
     End Function
@@ -63,6 +72,7 @@ Public Class Form1Tests
             Assert.StartsWith(Played(ChordEffects(form.i_fl_eff_1 - 1)) & rate & " Hz", Tick("Flaeche_Timer"))
             Assert.True(Timer("Ton_Timer").Enabled And Timer("Ton2_Timer").Enabled)
         Next
+        Assert.Equal(5, ReleasedAfterTheNotesEnd("Flaeche_Timer"))
     End Sub
 
     <Fact>
@@ -70,6 +80,7 @@ Public Class Form1Tests
         For Each rate As Integer In {form.i_ton_1, form.i_ton_2, form.i_ton_3, form.i_ton_4, form.i_ton_1}
             Assert.StartsWith(Played(ToneEffects(form.i_ton_eff_1 - 1)) & rate & " Hz", Tick("Ton_Timer"))
         Next
+        Assert.Equal(5, ReleasedAfterTheNotesEnd("Ton_Timer"))
     End Sub
 
     <Fact>
@@ -77,6 +88,7 @@ Public Class Form1Tests
         For Each rate As Integer In {form.i_ton_1, form.i_ton_2, form.i_ton_3, form.i_ton_4, form.i_ton_1}
             Assert.StartsWith(Played(ToneEffects(form.i_ton_eff_1 - 1)) & 2 * rate & " Hz", Tick("Ton2_Timer"))
         Next
+        Assert.Equal(5, ReleasedAfterTheNotesEnd("Ton2_Timer"))
     End Sub
 
     <Fact>
