@@ -121,7 +121,7 @@ Public Class SecondaryBuffer
         If Not description.ControlEffects Then
             Throw New InvalidOperationException("SetEffects needs BufferDescription.ControlEffects.")
         End If
-        If DateTime.Now < playEnds Then
+        If Status.Playing Then
             Throw New InvalidOperationException("SetEffects needs a buffer that is not playing.")
         End If
         effects = effectDescriptions
