@@ -582,7 +582,7 @@ Public Class Form1
             Label3.Text = Label3.Text & "G Min L + " & Str(i_fl_fq_4)
         End If
     End Sub
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Flaeche_Timer.Tick
+    Private Sub Flaeche_Timer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Flaeche_Timer.Tick
         ' The tone timers start only on the first chord tick, so the tone sequences begin one
         ' chord interval after launch. Re-enabling a running timer on later ticks does not change
         ' it.
