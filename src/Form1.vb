@@ -323,9 +323,9 @@ Public Class Form1
         ' The cooperative level has to be set before any buffer plays. Every timer tick comes
         ' after Load, so this holds.
         fxdevice.SetCooperativeLevel(Me.Handle, CooperativeLevel.Priority)
-        Dim i_var As Integer
+        Dim i_tf_ton As Integer
         Dim i_tf_fl As Integer
-        Dim i_tf_t As Integer
+        Dim i_tf_ton2 As Integer
 
         Randomize()
         ' The chord timer is enabled before its interval is picked below. Ticks only arrive
@@ -354,14 +354,14 @@ Public Class Form1
         ' Rnd() is in [0, 1) and the Single result is rounded to the nearest even Integer on
         ' assignment. This gives 1 for Rnd() up to 0.5 and 2 above, so 500 ms and 1000 ms are
         ' about equally likely.
-        i_var = (1 * Rnd()) + 1
-        If i_var = 1 Then
+        i_tf_ton = (1 * Rnd()) + 1
+        If i_tf_ton = 1 Then
             Ton_Timer.Interval = 500
         End If
-        If i_var >= 2 Then
+        If i_tf_ton >= 2 Then
             Ton_Timer.Interval = 1000
         End If
-        If i_var < 1 Then
+        If i_tf_ton < 1 Then
             Label6.Text = "< Error"
         End If
         ' The text shows whichever of the two intervals the branches above chose.
@@ -372,27 +372,27 @@ Public Class Form1
         Randomize()
         ' Rounding gives 1 to 6, but the end values get half the weight of the others. Rnd() =
         ' 0.95 gives 5.75, which rounds to 6 and picks 8000 ms.
-        i_tf_t = (5 * Rnd()) + 1
-        If i_tf_t = 1 Then
+        i_tf_ton2 = (5 * Rnd()) + 1
+        If i_tf_ton2 = 1 Then
             Ton2_Timer.Interval = 125
         End If
-        If i_tf_t = 2 Then
+        If i_tf_ton2 = 2 Then
             Ton2_Timer.Interval = 250
         End If
-        If i_tf_t = 3 Then
+        If i_tf_ton2 = 3 Then
             Ton2_Timer.Interval = 1000
         End If
-        If i_tf_t = 4 Then
+        If i_tf_ton2 = 4 Then
             Ton2_Timer.Interval = 2000
         End If
-        If i_tf_t = 5 Then
+        If i_tf_ton2 = 5 Then
             Ton2_Timer.Interval = 4000
         End If
-        If i_tf_t = 6 Then
+        If i_tf_ton2 = 6 Then
             Ton2_Timer.Interval = 8000
         End If
 
-        If i_tf_t < 1 Then
+        If i_tf_ton2 < 1 Then
             Label10.Text = "< Error"
         End If
         Label10.Text = Str(Ton2_Timer.Interval) & " ms"
