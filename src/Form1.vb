@@ -55,7 +55,6 @@ Public Class Form1
         Dim requestedBufferDescription As BufferDescription
         requestedBufferDescription = New BufferDescription()
         Dim effectDescriptions(0) As EffectDescription
-        Dim effectsReturnValues(0) As EffectsReturnValue
         Dim secondaryBuffer As SecondaryBuffer
         ' Without these flags, setting Frequency and calling SetEffects on the buffer would fail.
         requestedBufferDescription.ControlEffects = True
@@ -125,7 +124,7 @@ Public Class Form1
         End If
         ' DirectSound only accepts SetEffects while the buffer is stopped, so it must come before
         ' Play.
-        effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
+        secondaryBuffer.SetEffects(effectDescriptions)
         ' Default flags play the sample once, without looping. A new buffer is built for every
         ' note.
         fxbuffers.RemoveAll(AddressOf releasebuffer)
@@ -147,7 +146,6 @@ Public Class Form1
         Dim requestedBufferDescription As BufferDescription
         requestedBufferDescription = New BufferDescription()
         Dim effectDescriptions(0) As EffectDescription
-        Dim effectsReturnValues(0) As EffectsReturnValue
         Dim secondaryBuffer As SecondaryBuffer
         requestedBufferDescription.ControlEffects = True
         requestedBufferDescription.ControlFrequency = True
@@ -224,7 +222,7 @@ Public Class Form1
         If var_eff = 9 Then
             effectDescriptions(0).GuidEffectClass = DSoundHelper.StandardWavesReverbGuid
         End If
-        effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
+        secondaryBuffer.SetEffects(effectDescriptions)
         fxbuffers.RemoveAll(AddressOf releasebuffer)
         secondaryBuffer.Play(0, BufferPlayFlags.Default)
         fxbuffers.Add(secondaryBuffer)
@@ -233,7 +231,6 @@ Public Class Form1
         Dim requestedBufferDescription As BufferDescription
         requestedBufferDescription = New BufferDescription()
         Dim effectDescriptions(0) As EffectDescription
-        Dim effectsReturnValues(0) As EffectsReturnValue
         Dim secondaryBuffer As SecondaryBuffer
         requestedBufferDescription.ControlEffects = True
         requestedBufferDescription.ControlFrequency = True
@@ -309,7 +306,7 @@ Public Class Form1
         If var_eff = 9 Then
             effectDescriptions(0).GuidEffectClass = DSoundHelper.StandardWavesReverbGuid
         End If
-        effectsReturnValues = secondaryBuffer.SetEffects(effectDescriptions)
+        secondaryBuffer.SetEffects(effectDescriptions)
         fxbuffers.RemoveAll(AddressOf releasebuffer)
         secondaryBuffer.Play(0, BufferPlayFlags.Default)
         fxbuffers.Add(secondaryBuffer)
