@@ -13,10 +13,6 @@ Public Enum BufferPlayFlags
     [Default]
 End Enum
 
-Public Enum EffectsReturnValue
-    LocatedInSoftware
-End Enum
-
 Public Class Device
     Friend CooperativeLevelSet As Boolean
 
@@ -117,7 +113,7 @@ Public Class SecondaryBuffer
         position = newPosition
     End Sub
 
-    Public Function SetEffects(ByVal effectDescriptions As EffectDescription()) As EffectsReturnValue()
+    Public Sub SetEffects(ByVal effectDescriptions As EffectDescription())
         If Not description.ControlEffects Then
             Throw New InvalidOperationException("SetEffects needs BufferDescription.ControlEffects.")
         End If
@@ -125,8 +121,7 @@ Public Class SecondaryBuffer
             Throw New InvalidOperationException("SetEffects needs a buffer that is not playing.")
         End If
         effects = effectDescriptions
-        Return New EffectsReturnValue(effectDescriptions.Length - 1) {}
-    End Function
+    End Sub
 
     Public Sub Play(ByVal priority As Integer, ByVal flags As BufferPlayFlags)
         If Not parent.CooperativeLevelSet Then
